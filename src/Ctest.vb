@@ -1,0 +1,177 @@
+Imports System
+Imports System.Management
+
+''' <summary>
+''' Pings one machine and, if it answers, reads its inventory through WMI.
+''' </summary>
+Public Class Ctest
+
+    ''' <summary>
+    ''' Takes the four address octets and returns one tab-separated line; fields stay empty when the
+    ''' machine does not answer or a query fails.
+    ''' </summary>
+    Public Function getRAM(ByRef str1 As String, ByRef str2 As String, ByRef str3 As String, ByRef str4 As String) As String
+        Dim ping As Boolean
+        Dim scope As New ManagementScope()
+        Dim querySearch As ObjectQuery
+        Dim ttype As String = "REPLY"
+        Dim query2Search As ObjectQuery
+        Dim queryCSearch As ObjectQuery
+        Dim query2CSearch As ObjectQuery
+        Dim searcher As ManagementObjectSearcher
+        Dim searcher2 As ManagementObjectSearcher
+        Dim searcherCd As ManagementObjectSearcher
+        Dim searcherCp As ManagementObjectSearcher
+        Dim queryCollection As ManagementObjectCollection
+        Dim query2Collection As ManagementObjectCollection
+        Dim queryCCollection As ManagementObjectCollection
+        Dim queryCpCollection As ManagementObjectCollection
+        Dim GSPEED As String = ""
+        Dim ERR As String = ""
+        Dim tRam2 As String = ""
+        Dim tDisk As String = ""
+        Dim GCPU As String = ""
+        Dim USERN As String = ""
+        Dim OSCS As String = ""
+        Dim NETCONT As String = ""
+        Dim ReqSuc As String = ""
+        Dim CompM As ManagementObject
+        Dim Prod As ManagementObject
+        Dim disk As ManagementObject
+        Dim Proc As ManagementObject
+
+        Try
+
+            ' Waits 500 ms for a reply; an exception leaves ping False, so no WMI query follows.
+            ping = My.Computer.Network.Ping(str1 & "." & str2 & "." & str3 & "." & str4, 500)
+
+            If ping Then
+
+            Else
+                ttype = "NO REPLY"
+            End If
+        Catch
+        End Try
+        If ping = True Then
+
+            scope = New ManagementScope("\\" & str1 & "." & str2 & "." & str3 & "." & str4 & "\root\cimv2")
+
+            Try
+                scope.Connect()
+
+                querySearch = New ObjectQuery("SELECT * FROM Win32_ComputerSystem")
+                query2Search = New ObjectQuery("SELECT * FROM Win32_ComputerSystemProduct")
+                queryCSearch = New ObjectQuery("SELECT * FROM Win32_DiskDrive")
+                query2CSearch = New ObjectQuery("SELECT * FROM Win32_Processor")
+
+                searcher = New ManagementObjectSearcher(scope, querySearch)
+                searcher2 = New ManagementObjectSearcher(scope, query2Search)
+                searcherCd = New ManagementObjectSearcher(scope, queryCSearch)
+                searcherCp = New ManagementObjectSearcher(scope, query2CSearch)
+
+                queryCollection = searcher.Get()
+                query2Collection = searcher2.Get()
+                queryCCollection = searcherCd.Get()
+                queryCpCollection = searcherCp.Get()
+
+                ' Each loop keeps the last item, so with several disks or processors only the last
+                ' one is reported.
+                For Each CompM In queryCollection
+                    tRam2 = CompM("TotalPhysicalMemory")
+                    USERN = CompM("UserName")
+                    OSCS = CompM("Name")
+                Next
+
+
+                For Each Prod In query2Collection
+                    NETCONT = Prod("IdentifyingNumber")
+                Next
+
+                For Each disk In queryCCollection
+                    tDisk = disk("size")
+                Next
+
+                For Each Proc In queryCpCollection
+
+
+                    GCPU = Proc("CurrentClockSpeed")
+                Next
+
+
+            Catch e As Exception
+                ' The message is appended to the serial field with no tab, so the column count
+                ' stays the same.
+                ERR = e.Message
+            End Try
+        End If
+
+        ' Runs even without a reply. An empty value fails the numeric comparison, the Catch
+        ' swallows it, and the field comes out empty.
+        tRam2 = SetBytes(tRam2)
+        tDisk = SetBytes(tDisk)
+        USERN = trimdomain(USERN)
+        GCPU = SetCPU(GCPU)
+        ' Field order is address, reply status, name, RAM, disk, user, CPU speed, serial.
+        Return str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & ttype & vbTab & OSCS & vbTab & tRam2 & vbTab & tDisk & vbTab & USERN & vbTab & GCPU & vbTab & NETCONT & ERR
+    End Function
+    Public Function SetBytes(ByVal Bytes) As String
+        Dim res As String = ""
+
+        Try
+
+            ' 1073741824 is 1024^3, so 8589934592 bytes gives "8.00 GB".
+            If Bytes >= 1073741824 Then
+                SetBytes = Format(Bytes / 1024 / 1024 / 1024, "#0.00") & " GB"
+
+            ElseIf Bytes >= 1048576 Then
+                SetBytes = Format(Bytes / 1024 / 1024, "#0.00") & " MB"
+            ElseIf Bytes >= 1024 Then
+                SetBytes = Format(Bytes / 1024, "#0.00") & " KB"
+
+            ElseIf Bytes < 1024 Then
+                SetBytes = Fix(Bytes) & " Bytes"
+            End If
+        Catch
+        End Try
+
+    End Function
+    Public Function trimdomain(ByRef USR As String)
+
+        If USR Is Nothing Then USR = ""
+        Dim i As String = InStr(USR, "\")
+        If (i > 0) Then
+            USR = USR.Substring(i)
+        End If
+        USR = USR.ToUpper
+        Return USR
+    End Function
+    Public Function trimDNS(ByVal result)
+
+        ' For "pc01.corp.local", i is 5 and the result is "PC01".
+        Dim i As String = InStr(1, result, ".")
+        If (i > 0) Then
+            result = result.Substring(0, i - 1)
+        End If
+        result = result.ToUpper
+        Return result
+
+    End Function
+    Public Function SetCPU(ByVal CPU As String)
+        Dim res As String = ""
+
+
+        ' Speeds are in MHz: "800" gives "800 Mhz" and "2394" gives "2.394 Ghz". Any other length,
+        ' including empty, is returned unchanged.
+        If CPU.Length = 3 Then 'Mhz
+            CPU = CPU & " " & "Mhz"
+
+        End If
+
+        If CPU.Length = 4 Then ' Ghz
+            CPU = CPU.Insert(1, ".") & " Ghz"
+        End If
+
+
+        Return CPU
+    End Function
+End Class
