@@ -292,7 +292,6 @@ Public Class Form1
             ThreadTest.Abort()
         Catch
         End Try
-        Application.Exit()
 
     End Sub
 
