@@ -105,7 +105,7 @@ Public Class Form1
         serial = "Serial No."
         hdd = "HD Size"
         username = "User ID"
-        caption = "IP Address" & vbTab & "Host Status" & vbTab & "System RAM" & vbTab & "CPU" & vbTab & "Serial Number"
+        caption = "IP Address" & vbTab & "Host Status" & vbTab & host & vbTab & "System RAM" & vbTab & hdd & vbTab & username & vbTab & "CPU" & vbTab & serial
         If scanrunning = False Then
             ListView1.Items.Clear()
             workText.Remove(0, workText.Length)
