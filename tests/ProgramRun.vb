@@ -43,44 +43,55 @@ Public Class ProgramRun
     Private Sub RunProgram()
         Application.DoEvents() ' drops a quit that an earlier start left in the queue
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Home)
-        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        Dim timer As New Windows.Forms.Timer With {.Interval = 10}
         AddHandler timer.Tick, AddressOf Tick
         timer.Start()
         Try
             Call New Global.HardwareScanner_1.My.MyApplication().Run(New String() {})
         Finally
             timer.Dispose()
+            ' Mono's libgdiplus may crash when the finalizer frees a font while a window draws: this run's
+            ' forms and fonts go now, while nothing draws.
+            Global.HardwareScanner_1.My.MyProject.Forms.Form1 = Nothing
+            Global.HardwareScanner_1.My.MyProject.Forms.About = Nothing
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
             done.Set()
         End Try
     End Sub
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim forms As Form()
         Try
-            forms = Application.OpenForms.Cast(Of Form).ToArray()
-        Catch ex As InvalidOperationException
-            Return ' another thread changed the list; look again at the next tick
-        End Try
-        For Each form As Form In forms
-            If seen.Contains(form) OrElse Not (form.Visible OrElse TypeOf form Is Form1) Then Continue For
-            seen.Add(form)
-            Select Case form.GetType().Name
-                Case "Form1"
+            For Each form As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If TypeOf form Is Form1 AndAlso Not seen.Contains(form) Then
                     AddHandler form.Shown, Sub() Window = DirectCast(form, Form1)
-                Case "MessageBoxForm"
-                    SyncLock shown
-                        shown.Add(CStr(form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)))
-                    End SyncLock
-                    form.BeginInvoke(New MethodInvoker(AddressOf form.Close))
-                Case "DialogForm"
-                    ' The save dialog: type SaveAs as the file name and press Save. Its form serves each save.
-                    AddHandler form.VisibleChanged, Sub() seen.Remove(form)
-                    Dim controls As Control() = form.Controls.Cast(Of Control).ToArray()
-                    Dim label As Control = controls.First(Function(c) c.Text = "File name:")
-                    controls.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - label.Top)).First().Text = SaveAs
-                    form.BeginInvoke(New MethodInvoker(AddressOf controls.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick))
-            End Select
-        Next
+                    seen.Add(form)
+                ElseIf form.Visible AndAlso form.IsHandleCreated Then
+                    Select Case form.GetType().Name
+                        Case "MessageBoxForm"
+                            ' Closed again at each tick while it stays: with the scan thread's box open too, Mono may drop a close.
+                            form.BeginInvoke(New MethodInvoker(AddressOf form.Close))
+                            If Not seen.Contains(form) Then
+                                SyncLock shown
+                                    shown.Add(CStr(form.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)))
+                                End SyncLock
+                                seen.Add(form)
+                            End If
+                        Case "DialogForm"
+                            ' The save dialog: type SaveAs as the file name and press Save. Its form serves each save.
+                            If seen.Contains(form) Then Continue For
+                            AddHandler form.VisibleChanged, Sub() seen.Remove(form)
+                            Dim controls As Control() = form.Controls.Cast(Of Control).ToArray()
+                            Dim label As Control = controls.First(Function(c) c.Text = "File name:")
+                            controls.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - label.Top)).First().Text = SaveAs
+                            form.BeginInvoke(New MethodInvoker(AddressOf controls.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick))
+                            seen.Add(form)
+                    End Select
+                End If
+            Next
+        Catch ex As Exception
+            ' The scan thread's own message box changed the list or is not ready yet: look again at the next tick.
+        End Try
     End Sub
 
     ''' <summary>What the message boxes said so far, in order.</summary>

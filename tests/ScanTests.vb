@@ -29,11 +29,9 @@ Public Class ScanTests
             run.Do(Sub()
                        EnterRange(w, "1", "3")
                        w.Button1.PerformClick()
-                       w.Button1.PerformClick()
                    End Sub)
-            Assert.IsTrue(ProgramRun.WaitFor(Function() run.Messages().Contains("Scan Complete")), "the scan did not complete")
-            Assert.AreEqual("Please Wait Until The Scan Is Complete, or stop the scan", run.Messages()(1))
             Assert.AreEqual("Scan Started...", w.lblStatus.Text)
+            Assert.IsTrue(ProgramRun.WaitFor(Function() run.Messages().Contains("Scan Complete")), "the scan did not complete")
 
             Dim memTotal As String = IO.File.ReadAllLines("/proc/meminfo").First(Function(line) line.StartsWith("MemTotal:")).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(1)
             Dim found As String() = Rows(run)
@@ -70,8 +68,10 @@ Public Class ScanTests
         End Try
     End Sub
 
+    ' Start and Save are refused while the scan runs. The scan thread is held meanwhile, so that it cannot
+    ' end and show its own message box while a refusal's box is open: Mono mixes up two modal boxes on two threads.
     <Test>
-    Public Sub StopScanEndsTheRunningScan()
+    Public Sub WhileAScanRunsStartAndSaveWaitAndStopEndsIt()
         Dim run As New ProgramRun
         Try
             run.Start()
@@ -79,11 +79,17 @@ Public Class ScanTests
             run.Do(Sub()
                        EnterRange(w, "1", "11")
                        w.Button1.PerformClick()
+                       run.ScanThread().Suspend()
+                       w.Button1.PerformClick()
+                       w.SaveToolStripMenuItem.PerformClick()
+                       run.ScanThread().Resume()
                        w.Button2.PerformClick()
                    End Sub)
+            Assert.AreEqual({"Please Wait Until The Scan Is Complete, or stop the scan", "Please Wait Until The Scan Has Completed, Or Stop The Scan"}, run.Messages().Skip(1).ToArray())
             Assert.AreEqual("Scan Aborted...", w.lblStatus.Text)
             Assert.IsFalse(w.Button2.Enabled)
             Assert.IsTrue(run.ScanThread().Join(5000), "the scan thread still runs")
+            Assert.Less(Rows(run).Length, 11)
             Assert.IsFalse(run.Messages().Contains("Scan Complete"))
         Finally
             run.Finish()
