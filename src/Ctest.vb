@@ -51,6 +51,7 @@ Public Class Ctest
                 ttype = "NO REPLY"
             End If
         Catch
+            ttype = "NO REPLY"
         End Try
         If ping = True Then
 

@@ -238,7 +238,7 @@ Partial Class Form1
         '
         Me.SaveFileDialog1.DefaultExt = "csv"
         Me.SaveFileDialog1.FileName = "Scan.csv"
-        Me.SaveFileDialog1.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*"""
+        Me.SaveFileDialog1.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*"
         Me.SaveFileDialog1.Tag = "."
         Me.SaveFileDialog1.Title = "Save As CSV"
         '

@@ -53,7 +53,7 @@ Public Class Form1
                     End If
 
 
-                    If third = loop4th And Changed5Lstr = True Then
+                    If third > loop3rd And Changed5Lstr = True Then
                         loop5th = 0
                     End If
                     For fourth5 As Integer = loop5th To loop5thStop
@@ -72,6 +72,8 @@ Public Class Form1
                 Next
             Next
         Next
+        ' An empty range runs no address, so the loop above never calls scandone.
+        If loop3rd > loop4th Or loop5th > loop5thStop Then scandone()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -114,10 +116,10 @@ Public Class Form1
 
             lblStatus.Text = "Scan Started..."
 
-            ThreadTest = New System.Threading.Thread(AddressOf MyThreadTest)
-            ThreadTest.Start()
             scanrunning = True
             scancomplete = False
+            ThreadTest = New System.Threading.Thread(AddressOf MyThreadTest)
+            ThreadTest.Start()
         Else
             MsgBox("Please Wait Until The Scan Is Complete, or stop the scan", MsgBoxStyle.OkOnly, Nothing)
         End If

@@ -49,6 +49,25 @@ Public Class ScanTests
         End Try
     End Sub
 
+    ' 0.0.0.0, typed as plain zeros, is an address that ping refuses to send to.
+    <Test>
+    Public Sub AnAddressThatPingCannotReachGetsNoReply()
+        Dim run As New ProgramRun
+        Try
+            run.Start()
+            Dim w As Form1 = run.WaitForWindow()
+            run.Do(Sub()
+                       EnterRange(w, "0", "0")
+                       w.TextBox1.Text = "0"
+                       w.Button1.PerformClick()
+                   End Sub)
+            Assert.IsTrue(ProgramRun.WaitFor(Function() run.Messages().Contains("Scan Complete")), "the scan did not complete")
+            Assert.AreEqual({"0.0.0.0" & vbTab & "NO REPLY" & New String(vbTab(0), 6)}, Rows(run))
+        Finally
+            run.Finish()
+        End Try
+    End Sub
+
     <Test>
     Public Sub StartScanWithAnEmptyBoxDoesNothing()
         Dim run As New ProgramRun
