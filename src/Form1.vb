@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class Form1
-    Dim myTest As Ctest
+    Dim myTest As HostScanner
 
     Public isdemo As Boolean = True 'demo mode, change to false if the full version is downloaded
     Private intDemoNo As Integer = 10 ' the number of IP address's to scan in the demo
@@ -9,7 +9,7 @@ Public Class Form1
     Public demoMSG As String = "The DEMO version is limited to scanning " & intDemoNo & " IPs. Please visit http://SolvoNex.com to purchase the full version"
     Public DemoName As String = "Hardware Scanner for Windows: DEMO Version - Limited to " & intDemoNo & " IPs. SolvoNex.com"
 
-    Private Test As New Ctest
+    Private scanner As New HostScanner
     Private ThreadTest As System.Threading.Thread
 
     Dim scancomplete As Boolean = False
@@ -60,8 +60,8 @@ Public Class Form1
                         Dim fo2 As Integer = fourth5 + 1
 
 
-                        SetText(Test.getRAM(f2, s2, t2, fo2))
-                        workText.Append(Test.getRAM(f2, s2, t2, fo2))
+                        SetText(scanner.scanHost(f2, s2, t2, fo2))
+                        workText.Append(scanner.scanHost(f2, s2, t2, fo2))
                         workText.Append(vbCrLf)
 
                         If fourth5 = loop5thStop And third = loop4th Then

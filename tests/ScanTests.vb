@@ -38,7 +38,7 @@ Public Class ScanTests
             Assert.AreEqual(3, found.Length)
             For i As Integer = 0 To 2
                 Dim fields As String() = found(i).Split(vbTab)
-                Assert.AreEqual({"127.0.0." & (i + 1), "REPLY", Environment.MachineName, New Ctest().SetBytes(CDbl(memTotal) * 1024)}, fields.Take(4).ToArray())
+                Assert.AreEqual({"127.0.0." & (i + 1), "REPLY", Environment.MachineName, New HostScanner().SetBytes(CDbl(memTotal) * 1024)}, fields.Take(4).ToArray())
                 StringAssert.IsMatch("^\d+\.\d\d (GB|MB)$", fields(4))
                 Assert.AreEqual(Environment.UserName.ToUpper(), fields(5))
                 StringAssert.IsMatch("^(\d\.\d{3} Ghz|\d{3} Mhz)$", fields(6))

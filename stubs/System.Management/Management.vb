@@ -1,6 +1,6 @@
 ' STAND-IN FOR WMI (System.Management). Mono's System.Management implements no call, and no machine
-' here runs WMI, so this small library takes its place for Ctest.getRAM. It holds only the members
-' getRAM calls. A scope connects only to this machine's own loopback addresses (127.0.0.0/8) and
+' here runs WMI, so this small library takes its place for HostScanner.scanHost. It holds only the members
+' scanHost calls. A scope connects only to this machine's own loopback addresses (127.0.0.0/8) and
 ' answers each query by reading this machine's inventory from Linux (/proc, /sys, /etc) when the
 ' query runs; any other host fails as a machine whose WMI cannot be reached does.
 Imports System.Collections.Generic

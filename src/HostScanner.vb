@@ -4,13 +4,13 @@ Imports System.Management
 ''' <summary>
 ''' Pings one machine and, if it answers, reads its inventory through WMI.
 ''' </summary>
-Public Class Ctest
+Public Class HostScanner
 
     ''' <summary>
     ''' Takes the four address octets and returns one tab-separated line; fields stay empty when the
     ''' machine does not answer or a query fails.
     ''' </summary>
-    Public Function getRAM(ByRef str1 As String, ByRef str2 As String, ByRef str3 As String, ByRef str4 As String) As String
+    Public Function scanHost(ByRef str1 As String, ByRef str2 As String, ByRef str3 As String, ByRef str4 As String) As String
         Dim ping As Boolean
         Dim scope As New ManagementScope()
         Dim querySearch As ObjectQuery
