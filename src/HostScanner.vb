@@ -12,42 +12,38 @@ Public Class HostScanner
     ''' </summary>
     Public Function scanHost(ByRef str1 As String, ByRef str2 As String, ByRef str3 As String, ByRef str4 As String) As String
         Dim ping As Boolean
-        Dim scope As New ManagementScope()
-        Dim querySearch As ObjectQuery
+        Dim scope As ManagementScope
+        Dim computerSystemQuery As ObjectQuery
         Dim ttype As String = "REPLY"
-        Dim query2Search As ObjectQuery
-        Dim queryCSearch As ObjectQuery
-        Dim query2CSearch As ObjectQuery
-        Dim searcher As ManagementObjectSearcher
-        Dim searcher2 As ManagementObjectSearcher
-        Dim searcherCd As ManagementObjectSearcher
-        Dim searcherCp As ManagementObjectSearcher
-        Dim queryCollection As ManagementObjectCollection
-        Dim query2Collection As ManagementObjectCollection
-        Dim queryCCollection As ManagementObjectCollection
-        Dim queryCpCollection As ManagementObjectCollection
-        Dim GSPEED As String = ""
+        Dim productQuery As ObjectQuery
+        Dim diskQuery As ObjectQuery
+        Dim processorQuery As ObjectQuery
+        Dim computerSystemSearcher As ManagementObjectSearcher
+        Dim productSearcher As ManagementObjectSearcher
+        Dim diskSearcher As ManagementObjectSearcher
+        Dim processorSearcher As ManagementObjectSearcher
+        Dim computerSystems As ManagementObjectCollection
+        Dim products As ManagementObjectCollection
+        Dim disks As ManagementObjectCollection
+        Dim processors As ManagementObjectCollection
         Dim ERR As String = ""
         Dim tRam2 As String = ""
         Dim tDisk As String = ""
         Dim GCPU As String = ""
         Dim USERN As String = ""
-        Dim OSCS As String = ""
-        Dim NETCONT As String = ""
-        Dim ReqSuc As String = ""
-        Dim CompM As ManagementObject
-        Dim Prod As ManagementObject
+        Dim hostName As String = ""
+        Dim serialNumber As String = ""
+        Dim computerSystem As ManagementObject
+        Dim product As ManagementObject
         Dim disk As ManagementObject
-        Dim Proc As ManagementObject
+        Dim processor As ManagementObject
 
         Try
 
             ' Waits 500 ms for a reply; an exception leaves ping False, so no WMI query follows.
             ping = My.Computer.Network.Ping(str1 & "." & str2 & "." & str3 & "." & str4, 500)
 
-            If ping Then
-
-            Else
+            If Not ping Then
                 ttype = "NO REPLY"
             End If
         Catch
@@ -60,42 +56,42 @@ Public Class HostScanner
             Try
                 scope.Connect()
 
-                querySearch = New ObjectQuery("SELECT * FROM Win32_ComputerSystem")
-                query2Search = New ObjectQuery("SELECT * FROM Win32_ComputerSystemProduct")
-                queryCSearch = New ObjectQuery("SELECT * FROM Win32_DiskDrive")
-                query2CSearch = New ObjectQuery("SELECT * FROM Win32_Processor")
+                computerSystemQuery = New ObjectQuery("SELECT * FROM Win32_ComputerSystem")
+                productQuery = New ObjectQuery("SELECT * FROM Win32_ComputerSystemProduct")
+                diskQuery = New ObjectQuery("SELECT * FROM Win32_DiskDrive")
+                processorQuery = New ObjectQuery("SELECT * FROM Win32_Processor")
 
-                searcher = New ManagementObjectSearcher(scope, querySearch)
-                searcher2 = New ManagementObjectSearcher(scope, query2Search)
-                searcherCd = New ManagementObjectSearcher(scope, queryCSearch)
-                searcherCp = New ManagementObjectSearcher(scope, query2CSearch)
+                computerSystemSearcher = New ManagementObjectSearcher(scope, computerSystemQuery)
+                productSearcher = New ManagementObjectSearcher(scope, productQuery)
+                diskSearcher = New ManagementObjectSearcher(scope, diskQuery)
+                processorSearcher = New ManagementObjectSearcher(scope, processorQuery)
 
-                queryCollection = searcher.Get()
-                query2Collection = searcher2.Get()
-                queryCCollection = searcherCd.Get()
-                queryCpCollection = searcherCp.Get()
+                computerSystems = computerSystemSearcher.Get()
+                products = productSearcher.Get()
+                disks = diskSearcher.Get()
+                processors = processorSearcher.Get()
 
                 ' Each loop keeps the last item, so with several disks or processors only the last
                 ' one is reported.
-                For Each CompM In queryCollection
-                    tRam2 = CompM("TotalPhysicalMemory")
-                    USERN = CompM("UserName")
-                    OSCS = CompM("Name")
+                For Each computerSystem In computerSystems
+                    tRam2 = computerSystem("TotalPhysicalMemory")
+                    USERN = computerSystem("UserName")
+                    hostName = computerSystem("Name")
                 Next
 
 
-                For Each Prod In query2Collection
-                    NETCONT = Prod("IdentifyingNumber")
+                For Each product In products
+                    serialNumber = product("IdentifyingNumber")
                 Next
 
-                For Each disk In queryCCollection
+                For Each disk In disks
                     tDisk = disk("size")
                 Next
 
-                For Each Proc In queryCpCollection
+                For Each processor In processors
 
 
-                    GCPU = Proc("CurrentClockSpeed")
+                    GCPU = processor("CurrentClockSpeed")
                 Next
 
 
@@ -113,10 +109,9 @@ Public Class HostScanner
         USERN = trimdomain(USERN)
         GCPU = SetCPU(GCPU)
         ' Field order is address, reply status, name, RAM, disk, user, CPU speed, serial.
-        Return str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & ttype & vbTab & OSCS & vbTab & tRam2 & vbTab & tDisk & vbTab & USERN & vbTab & GCPU & vbTab & NETCONT & ERR
+        Return str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & ttype & vbTab & hostName & vbTab & tRam2 & vbTab & tDisk & vbTab & USERN & vbTab & GCPU & vbTab & serialNumber & ERR
     End Function
     Public Function SetBytes(ByVal Bytes) As String
-        Dim res As String = ""
 
         Try
 
@@ -139,7 +134,7 @@ Public Class HostScanner
     Public Function trimdomain(ByRef USR As String)
 
         If USR Is Nothing Then USR = ""
-        Dim i As String = InStr(USR, "\")
+        Dim i As Integer = InStr(USR, "\")
         If (i > 0) Then
             USR = USR.Substring(i)
         End If
@@ -149,7 +144,7 @@ Public Class HostScanner
     Public Function trimDNS(ByVal result)
 
         ' For "pc01.corp.local", i is 5 and the result is "PC01".
-        Dim i As String = InStr(1, result, ".")
+        Dim i As Integer = InStr(1, result, ".")
         If (i > 0) Then
             result = result.Substring(0, i - 1)
         End If
@@ -158,7 +153,6 @@ Public Class HostScanner
 
     End Function
     Public Function SetCPU(ByVal CPU As String)
-        Dim res As String = ""
 
 
         ' Speeds are in MHz: "800" gives "800 Mhz" and "2394" gives "2.394 Ghz". Any other length,

@@ -12,9 +12,6 @@ Namespace System.Management
     Public Class ManagementScope
         Friend Path As String
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal path As String)
             Me.Path = path
         End Sub
