@@ -1,8 +1,6 @@
 Imports System.IO
 
 Public Class Form1
-    Dim myTest As HostScanner
-
     Public isdemo As Boolean = True 'demo mode, change to false if the full version is downloaded
     Private intDemoNo As Integer = 10 ' the number of IP address's to scan in the demo
     Private intDemoDays As Integer = 20 'number of days until the demo expires
@@ -18,8 +16,7 @@ Public Class Form1
     ' Thread creations and runs
     Public Sub MyThreadTest()
 
-        Dim intIP As Integer
-        Dim intIPs As Integer
+        Dim loop4thLastStop As Integer
 
         ' get the loop data
         Dim loop1st As Integer = TextBox1.Text - 1
@@ -27,36 +24,36 @@ Public Class Form1
         Dim loop2nd As Integer = TextBox2.Text - 1
         Dim loop2ndStop As Integer = TextBox2.Text - 1
         Dim loop3rd As Integer = TextBox3.Text - 1
-        Dim loop4th As Integer = TextBox6.Text - 1
-        Dim loop5th As Integer = TextBox4.Text - 1
-        Dim loop5thStop As Integer = TextBox5.Text - 1
-        intIP = loop5thStop
+        Dim loop3rdStop As Integer = TextBox6.Text - 1
+        Dim loop4th As Integer = TextBox4.Text - 1
+        Dim loop4thStop As Integer = TextBox5.Text - 1
+        loop4thLastStop = loop4thStop
 
-        Dim Changed5Lstr As Boolean
+        Dim spansSubnets As Boolean
 
         ' Start the loop
-        If loop4th > loop3rd Then
-            loop5thStop = 254
-            Changed5Lstr = True
+        If loop3rdStop > loop3rd Then
+            loop4thStop = 254
+            spansSubnets = True
         End If
 
         For first As Integer = loop1st To loop1stStop
             Dim f2 As Integer = first + 1
             For second As Integer = loop2nd To loop2ndStop
                 Dim s2 As Integer = second + 1
-                For third As Integer = loop3rd To loop4th
+                For third As Integer = loop3rd To loop3rdStop
                     Dim t2 As Integer = third + 1
 
 
-                    If third = loop4th Then
-                        loop5thStop = intIP
+                    If third = loop3rdStop Then
+                        loop4thStop = loop4thLastStop
                     End If
 
 
-                    If third > loop3rd And Changed5Lstr = True Then
-                        loop5th = 0
+                    If third > loop3rd And spansSubnets = True Then
+                        loop4th = 0
                     End If
-                    For fourth5 As Integer = loop5th To loop5thStop
+                    For fourth5 As Integer = loop4th To loop4thStop
                         Dim fo2 As Integer = fourth5 + 1
 
 
@@ -64,7 +61,7 @@ Public Class Form1
                         workText.Append(scanner.scanHost(f2, s2, t2, fo2))
                         workText.Append(vbCrLf)
 
-                        If fourth5 = loop5thStop And third = loop4th Then
+                        If fourth5 = loop4thStop And third = loop3rdStop Then
                             scandone()
                         End If
 
@@ -73,7 +70,7 @@ Public Class Form1
             Next
         Next
         ' An empty range runs no address, so the loop above never calls scandone.
-        If loop3rd > loop4th Or loop5th > loop5thStop Then scandone()
+        If loop3rd > loop3rdStop Or loop4th > loop4thStop Then scandone()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
