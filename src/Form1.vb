@@ -96,15 +96,7 @@ Public Class Form1
 
         Button2.Enabled = True
         Dim caption As String
-        Dim host As String
-        Dim serial As String
-        Dim hdd As String
-        Dim username As String
-        host = "Host Name"
-        serial = "Serial No."
-        hdd = "HD Size"
-        username = "User ID"
-        caption = "IP Address" & vbTab & "Host Status" & vbTab & host & vbTab & "System RAM" & vbTab & hdd & vbTab & username & vbTab & "CPU" & vbTab & serial
+        caption = "IP Address" & vbTab & "Host Status" & vbTab & "Host Name" & vbTab & "System RAM" & vbTab & "HD Size" & vbTab & "User ID" & vbTab & "CPU" & vbTab & "Serial No."
         If scanrunning = False Then
             ListView1.Items.Clear()
             workText.Remove(0, workText.Length)
@@ -136,23 +128,16 @@ Public Class Form1
                 Return
             End If
             Anarray = Split(text, vbTab)
-            Dim i As Integer = 0
-            Do Until i = 1
-
-                Dim lv As New ListViewItem
-                lv.Text = Anarray(0)
-                lv.SubItems.Add(Anarray(1))
-                lv.SubItems.Add(Anarray(2))
-                lv.SubItems.Add(Anarray(3))
-                lv.SubItems.Add(Anarray(4))
-                lv.SubItems.Add(Anarray(5))
-                lv.SubItems.Add(Anarray(6))
-                lv.SubItems.Add(Anarray(7))
-                ListView1.Items.Add(lv)
-
-                i = i + 1
-
-            Loop
+            Dim lv As New ListViewItem
+            lv.Text = Anarray(0)
+            lv.SubItems.Add(Anarray(1))
+            lv.SubItems.Add(Anarray(2))
+            lv.SubItems.Add(Anarray(3))
+            lv.SubItems.Add(Anarray(4))
+            lv.SubItems.Add(Anarray(5))
+            lv.SubItems.Add(Anarray(6))
+            lv.SubItems.Add(Anarray(7))
+            ListView1.Items.Add(lv)
 
         Catch ex As Exception
 
@@ -184,12 +169,12 @@ Public Class Form1
             For i = 0 To strToCheck.Length - 1
                 If Not UCase(strToCheck.Chars(i)) Like "[1234567890]" Then
                     MsgBox("Please Enter a Number", MsgBoxStyle.OkOnly, Nothing)
-                    strToCheck = CStr(500)
+                    strToCheck = "500"
                     Return False
                 Else
                     If strToCheck > 500 Then
                         MsgBox("Please Enter a Number Between 0 - 500", MsgBoxStyle.OkOnly, Nothing)
-                        strToCheck = CStr(500)
+                        strToCheck = "500"
                         Return False
                     End If
                 End If
