@@ -1,6 +1,6 @@
 Imports NUnit.Framework
 
-' Jobs 5, 6 and 7: File > Save, Help > About, File > Exit.
+' File > Save, Help > About, File > Exit.
 <TestFixture>
 Public Class MenuTests
 

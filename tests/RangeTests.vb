@@ -1,6 +1,6 @@
 Imports NUnit.Framework
 
-' Job 2: entering the range.
+' Entering the range.
 <TestFixture>
 Public Class RangeTests
 

@@ -1,6 +1,6 @@
 Imports NUnit.Framework
 
-' Jobs 3 and 4: Start Scan and Stop Scan, on this machine's own loopback addresses only.
+' Start Scan and Stop Scan, on this machine's own loopback addresses only.
 <TestFixture>
 Public Class ScanTests
 

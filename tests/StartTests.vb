@@ -1,6 +1,6 @@
 Imports NUnit.Framework
 
-' Job 1: the start, behind the trial check.
+' The start, behind the trial check.
 <TestFixture>
 Public Class StartTests
 
