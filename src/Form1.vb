@@ -61,16 +61,11 @@ Public Class Form1
                         workText.Append(scanner.scanHost(f2, s2, t2, fo2))
                         workText.Append(vbCrLf)
 
-                        If fourth5 = loop4thStop And third = loop3rdStop Then
-                            scandone()
-                        End If
-
                     Next
                 Next
             Next
         Next
-        ' An empty range runs no address, so the loop above never calls scandone.
-        If loop3rd > loop3rdStop Or loop4th > loop4thStop Then scandone()
+        scandone()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
