@@ -57,8 +57,9 @@ Public Class Form1
                         Dim fo2 As Integer = fourth5 + 1
 
 
-                        SetText(scanner.scanHost(f2, s2, t2, fo2))
-                        workText.Append(scanner.scanHost(f2, s2, t2, fo2))
+                        Dim row As String = scanner.scanHost(f2, s2, t2, fo2)
+                        SetText(row)
+                        workText.Append(row)
                         workText.Append(vbCrLf)
 
                     Next
